@@ -278,7 +278,7 @@ Public Class FunzioniTrascinamenti
             Me.ListView2.CheckBoxes = False
             Me.ListView2.FullRowSelect = True
             Me.ListView2.GridLines = True
-            Me.ListView2.Sorting = SortOrder.None
+            Me.ListView2.Sorting = System.Windows.Forms.SortOrder.None
 
 
             Try
@@ -304,7 +304,7 @@ Public Class FunzioniTrascinamenti
 
                 Dim objImageListSmall As ImageList = New ImageList
                 Dim objImageListLarge As ImageList = New ImageList
-                objImageListSmall.Images.Add(Image.FromFile(Application.StartupPath & "\Ico\ok.ico"))
+                objImageListSmall.Images.Add(Image.FromFile(Path.Combine(Application.StartupPath, "Ico", "ok.ico")))
 
                 ' Associate the image lists with the list view control.
                 ListView2.LargeImageList = objImageListLarge

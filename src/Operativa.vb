@@ -70,7 +70,7 @@ Public Class Operativa
             ListView1.CheckBoxes = False
             ListView1.FullRowSelect = True
             ListView1.GridLines = True
-            ListView1.Sorting = SortOrder.None
+            ListView1.Sorting = System.Windows.Forms.SortOrder.None
 
 
             Try
@@ -297,7 +297,7 @@ Public Class Operativa
                 ImPLa = New ImageList
 
                 ' Every period row is created with image index 0, which is this icon.
-                ImGr.Images.Add(Image.FromFile(Application.StartupPath & "\Ico\ok.ico"))
+                ImGr.Images.Add(Image.FromFile(Path.Combine(Application.StartupPath, "Ico", "ok.ico")))
                 ListView1.LargeImageList = ImPLa
                 ListView1.SmallImageList = ImGr
 
@@ -394,7 +394,7 @@ Public Class Operativa
             ListView2.CheckBoxes = True
             ListView2.FullRowSelect = True
             ListView2.GridLines = True
-            ListView2.Sorting = SortOrder.None
+            ListView2.Sorting = System.Windows.Forms.SortOrder.None
 
 
             Try
