@@ -320,7 +320,9 @@ Public Class Operativa
         idTrascinamento = ListView1.Items(e.ItemIndex).SubItems(0).Text
         TipoOp = ListView1.Items(e.ItemIndex).SubItems(1).Text
 
-        ListView_Select()
+        ' The list is rebuilt once the selection has finished: Mono's ListView fails when the
+        ' selected item is cleared away inside this event.
+        BeginInvoke(New MethodInvoker(AddressOf ListView_Select))
     End Sub
 
     Private Sub Amministrato()
