@@ -17,7 +17,7 @@ Public Class FunzioniTrascinamenti
     End Property
 
     ''' <summary>
-    ''' This is used only when ParametroSelezione is 3, to load the single Trascinamenti row with
+    ''' This is used only when ParametroSelezione is 2 or 3, to load the single Trascinamenti row with
     ''' this ID.
     ''' </summary>
     Dim m_ParametroIDTrascinamento As String
@@ -48,7 +48,7 @@ Public Class FunzioniTrascinamenti
             objReader.Close()
             Dim objConnection As SqlConnection
             objConnection = New SqlConnection(Stringaconnessione)
-            ' Modes 1 and 2 load the whole Trascinamenti table, and mode 3 loads only the
+            ' Mode 1 loads the whole Trascinamenti table, and modes 2 and 3 load only the
             ' requested row. Each call replaces objDataSet, objDataView and objCurrencyManager.
             Select Case m_ParametroSelezione
                 Case 1
@@ -64,7 +64,8 @@ Public Class FunzioniTrascinamenti
                 Case 2
                     Dim objDataAdapter2 As SqlDataAdapter
                     objDataAdapter2 = New SqlDataAdapter(" SELECT ID, IDAna, Reparto, Dal, Al, TipoOp " & _
-                    " FROM Trascinamenti ", objConnection)
+                    " FROM Trascinamenti WHERE ID = @ID", objConnection)
+                    objDataAdapter2.SelectCommand.Parameters.AddWithValue("@ID", If(m_ParametroIDTrascinamento, ""))
                     objDataSet = New DataSet()
                     objDataAdapter2.Fill(objDataSet, "Trascinamenti")
                     objDataView = New DataView(objDataSet.Tables("Trascinamenti"))
@@ -163,8 +164,8 @@ Public Class FunzioniTrascinamenti
         txtIDReparto.DataBindings.Clear()
 
         txtID.DataBindings.Add("Text", objDataView, "ID")
-        txtDal.DataBindings.Add("Text", objDataView, "Dal")
-        txtAl.DataBindings.Add("Text", objDataView, "Al")
+        txtDal.DataBindings.Add("Value", objDataView, "Dal")
+        txtAl.DataBindings.Add("Value", objDataView, "Al")
         txtTipo.DataBindings.Add("Text", objDataView, "TipoOp")
         txtIDReparto.DataBindings.Add("Text", objDataView, "Reparto")
     End Sub
@@ -172,7 +173,7 @@ Public Class FunzioniTrascinamenti
 
         ' This also runs when Reparti or RepartiMod assigns DataSource, so the detail list is
         ' loaded as soon as the combo is bound.
-        txtTipo.Text = txtReparto.SelectedValue
+        txtIDReparto.Text = txtReparto.SelectedValue
         ListViewDet_Select()
     End Sub
 

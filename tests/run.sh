@@ -14,4 +14,4 @@ server=$!
 trap 'kill $server 2>/dev/null' EXIT
 for _ in $(seq 50); do (echo >/dev/tcp/localhost/14330) 2>/dev/null && break; sleep 0.2; done
 cd tests/PROTE.Tests/bin/Debug/net48
-MONO_IOMAP=all timeout 600 xvfb-run -a mono PROTE.Tests.exe "$@"
+MONO_IOMAP=all timeout 300 xvfb-run -a mono PROTE.Tests.exe "$@"

@@ -42,7 +42,9 @@ Module Ui
         If top Is Nothing Then Return
         Handled.Add(top)
         If Pending.Count > 0 Then
-            Pending.Dequeue()(top)
+            ' Run outside Tick, so that the timer goes on ticking for the windows that the handler opens.
+            Dim handler = Pending.Dequeue()
+            top.BeginInvoke(New MethodInvoker(Sub() handler(top)))
         Else
             Unexpected.Add(top.Text & ": " & CStr(top.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)?.GetValue(top)))
             top.Close()
