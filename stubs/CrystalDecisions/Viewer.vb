@@ -25,7 +25,7 @@ Namespace CrystalDecisions.Windows.Forms
                 Dim pages As New TabControl With {.Dock = DockStyle.Fill}
                 For Each table In document.Database.Tables
                     Dim page As New TabPage(table.Name)
-                    page.Controls.Add(New DataGridView With {.Dock = DockStyle.Fill, .ReadOnly = True, .DataSource = table.DataSource})
+                    page.Controls.Add(New DataGridView With {.Dock = DockStyle.Fill, .ReadOnly = True, .AllowUserToAddRows = False, .DataSource = table.DataSource})
                     pages.TabPages.Add(page)
                 Next
                 Controls.Add(pages)
