@@ -123,12 +123,12 @@ class Database:
 
     def describe(self, text, cursor, rows):
         """Types each result column from its declared type, found through a view of the query."""
-        declared = {}
+        declared = []
         try:
             self.conn.execute("CREATE TEMP VIEW __describe AS " + re.sub(r"@\w+", "NULL", text))
             declared = [column_kind(r[2]) for r in self.conn.execute("PRAGMA table_info(__describe)")]
         except sqlite3.Error:
-            declared = []
+            pass
         finally:
             self.conn.execute("DROP VIEW IF EXISTS __describe")
         columns = []
