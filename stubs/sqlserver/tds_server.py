@@ -86,9 +86,8 @@ class Database:
 
     def load(self, path):
         with open(path, encoding="utf-8-sig") as f:
-            for statement in split_statements(f.read()):
-                self.conn.execute(translate(statement, self.text_columns))
-                self.refresh_schema()
+            for _ in self.execute(f.read(), {}):
+                pass
 
     def refresh_schema(self):
         """Notes the text columns, and makes each datetime column convert what is stored in it."""

@@ -32,9 +32,14 @@ Module Ui
     ''' <summary>A handler that notes a message box's text and presses one of its buttons.</summary>
     Function Press(ByVal button As String) As Action(Of Form)
         Return Sub(box)
-                   Messages.Add(CStr(box.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(box)))
+                   Messages.Add(MessageText(box))
                    AllControls(box).OfType(Of Button)().First(Function(b) b.Text.Replace("&", "") = button).PerformClick()
                End Sub
+    End Function
+
+    ''' <summary>The text of a Mono message box; Nothing for another window.</summary>
+    Private Function MessageText(ByVal window As Form) As String
+        Return CStr(window.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)?.GetValue(window))
     End Function
 
     Private Sub Ticker_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles Ticker.Tick
@@ -46,7 +51,7 @@ Module Ui
             Dim handler = Pending.Dequeue()
             top.BeginInvoke(New MethodInvoker(Sub() handler(top)))
         Else
-            Unexpected.Add(top.Text & ": " & CStr(top.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)?.GetValue(top)))
+            Unexpected.Add(top.Text & ": " & MessageText(top))
             top.Close()
         End If
     End Sub
