@@ -303,6 +303,9 @@ Public Class FunzioniTrascinamenti
                 ' ListView2_ItemSelectionChanged through SubItems(2).
                 Me.ListView2.Columns.Add("TIPO OP", 0, HorizontalAlignment.Left)
 
+                ' The image lists of the previous load are released before new ones replace them.
+                If ListView2.SmallImageList IsNot Nothing Then ListView2.SmallImageList.Dispose()
+                If ListView2.LargeImageList IsNot Nothing Then ListView2.LargeImageList.Dispose()
                 Dim objImageListSmall As ImageList = New ImageList
                 Dim objImageListLarge As ImageList = New ImageList
                 objImageListSmall.Images.Add(Image.FromFile(Path.Combine(Application.StartupPath, "Ico", "ok.ico")))
@@ -381,12 +384,13 @@ Public Class FunzioniTrascinamenti
                 objCommand.Parameters.AddWithValue("@Dal", (txtDal.Text))
                 objCommand.Parameters.AddWithValue("@Al", (txtAl.Text))
                 objCommand.Parameters.AddWithValue("@TipoOp", txtTipo.Text)
-                ' An SQL error on the insert is shown here and not passed to the outer Catch, so
-                ' the steps below still run.
+                ' An SQL error on the insert is shown here and passed on to the outer Catch, so
+                ' the steps below are skipped and the failure is reported.
                 Try
                     objCommand.ExecuteNonQuery()
                 Catch ex As SqlException
                     MessageBox.Show(ex.Message)
+                    Throw
                 End Try
 
 
@@ -396,6 +400,7 @@ Public Class FunzioniTrascinamenti
                 ShowPosition()
                 MsgBox("Record Inserito")
             Catch Excep As Exception
+                objConnection.Close()
                 MsgBox("Inserimento record fallito")
             End Try
             ' The dialog closes after every insert attempt, whether it succeeded or failed.
@@ -450,6 +455,7 @@ Public Class FunzioniTrascinamenti
                 ShowPosition()
                 MsgBox("Record Modificato")
             Catch Excep As Exception
+                objConnection.Close()
                 MsgBox("Modifica record fallita")
             End Try
             ' The dialog closes after every modify attempt, whether it succeeded or failed.
@@ -496,6 +502,7 @@ Public Class FunzioniTrascinamenti
                     ShowPosition()
                     MsgBox("Record Eliminato")
                 Catch Excep As Exception
+                    objConnection.Close()
                     MsgBox("Eliminazione record fallito")
                 End Try
             End If

@@ -293,6 +293,9 @@ Public Class Operativa
                 ListView1.Columns.Add("M", 30, HorizontalAlignment.Center)
                 ListView1.Columns.Add("G", 30, HorizontalAlignment.Center)
 
+                ' The image lists of the previous load are released before new ones replace them.
+                If ListView1.SmallImageList IsNot Nothing Then ListView1.SmallImageList.Dispose()
+                If ListView1.LargeImageList IsNot Nothing Then ListView1.LargeImageList.Dispose()
                 ImGr = New ImageList
                 ImPLa = New ImageList
 
@@ -314,9 +317,11 @@ Public Class Operativa
     ''' <summary>
     ''' The selected period's ID and type only reach the dialogs through ToolStripStatusLabel1 and
     ''' 3, which ListView_Select writes. StatusStrip1 is not visible, so these labels act purely as
-    ''' storage. Selecting the totals row stores its empty text as the ID.
+    ''' storage. Selecting the totals row stores its empty text as the ID. A row being deselected
+    ''' changes nothing, so the row selected next is the one kept.
     ''' </summary>
     Private Sub ListView1_ItemSelectionChanged(ByVal sender As Object, ByVal e As System.Windows.Forms.ListViewItemSelectionChangedEventArgs) Handles ListView1.ItemSelectionChanged
+        If Not e.IsSelected Then Exit Sub
         idTrascinamento = ListView1.Items(e.ItemIndex).SubItems(0).Text
         TipoOp = ListView1.Items(e.ItemIndex).SubItems(1).Text
 

@@ -188,6 +188,8 @@ Public Class Report
         daA.Fill(tbltrascinamenti)
 
         Dim reportDocument As New ReportDocument
+        ' The document is released when the form closes.
+        AddHandler FormClosed, Sub() reportDocument.Dispose()
 
         ' The report is read from the Report folder under the base directory, not from the
         ' embedded rptAttoDispositivo resource.
