@@ -18,7 +18,7 @@ Public Class Operativa
     Dim objDataSet As DataSet
     Dim objDataView As DataView
     Dim objCurrencyManager As CurrencyManager
-    Private Sub Trascinamenti_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub Operativa_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Amministrato()
     End Sub
 
@@ -42,8 +42,8 @@ Public Class Operativa
         Dim objListViewItem As ListViewItem
         Dim ObjDR As SqlDataReader
         Dim LItem As ListViewItem
-        Dim ImGr As ImageList
-        Dim ImPLa As ImageList
+        Dim objImageListSmall As ImageList
+        Dim objImageListLarge As ImageList
 
         If Not File.Exists(FILE_NAME) Then
             MsgBox(FILE_NAME & " Stringa di connessione mancante.")
@@ -102,8 +102,8 @@ Public Class Operativa
                     Dim DD2 As Date
                     Dim ColonneMese As Long
                     Dim Giorni As String
-                    Dim tot As Integer
-                    Dim d As Integer
+                    Dim GiornoAl As Integer
+                    Dim GiornoDal As Integer
 
                     ' Dal and Al must both be present and parseable by DateTime.Parse in the
                     ' current culture, or the row cannot be built.
@@ -205,22 +205,22 @@ Public Class Operativa
                         GiTot(i - 1) = GiTot(i - 1) + 1
                     End If
                     i = i + 1
-                    d = DatePart("d", DD1)
-                    tot = DatePart("d", DD2)
+                    GiornoDal = DatePart("d", DD1)
+                    GiornoAl = DatePart("d", DD2)
 
                     Dim inter As Long
                     ' Days count both ends: 01/01 to 31/01 gives 31 and the same date gives 1. If
                     ' the end day is earlier than the start day, the days are counted from the
                     ' start day in the previous month. For 15/03/2010 to 10/03/2013: 28 days back
                     ' to 10/02, minus 5, plus 1 = 24, so the row reads 2 years 11 months 24 days.
-                    If tot >= d Then
-                        inter = tot - d + 1
+                    If GiornoAl >= GiornoDal Then
+                        inter = GiornoAl - GiornoDal + 1
                         objListViewItem.SubItems.Add(inter.ToString)
                     Else
                         Dim D1 As Date
 
                         D1 = DateAdd("m", -1, DD2)
-                        inter = DateDiff("d", D1, DD2) - (d - tot) + 1
+                        inter = DateDiff("d", D1, DD2) - (GiornoDal - GiornoAl) + 1
                         objListViewItem.SubItems.Add(inter.ToString)
                     End If
 
@@ -296,13 +296,13 @@ Public Class Operativa
                 ' The image lists of the previous load are released before new ones replace them.
                 If ListView1.SmallImageList IsNot Nothing Then ListView1.SmallImageList.Dispose()
                 If ListView1.LargeImageList IsNot Nothing Then ListView1.LargeImageList.Dispose()
-                ImGr = New ImageList
-                ImPLa = New ImageList
+                objImageListSmall = New ImageList
+                objImageListLarge = New ImageList
 
                 ' Every period row is created with image index 0, which is this icon.
-                ImGr.Images.Add(Image.FromFile(Path.Combine(Application.StartupPath, "Ico", "ok.ico")))
-                ListView1.LargeImageList = ImPLa
-                ListView1.SmallImageList = ImGr
+                objImageListSmall.Images.Add(Image.FromFile(Path.Combine(Application.StartupPath, "Ico", "ok.ico")))
+                ListView1.LargeImageList = objImageListLarge
+                ListView1.SmallImageList = objImageListSmall
 
             Catch myerror As SqlException
                 MsgBox("Error: " & myerror.ToString)
