@@ -30,7 +30,7 @@ Public Class FunzioniTrascinamenti
     ''' <summary>
     ''' The connection string is the first line of this file, stored beside the executable.
     ''' </summary>
-    Dim FILE_NAME = Path.GetDirectoryName(Application.ExecutablePath.ToString()).ToString() & "\myConnectionString.txt"
+    Dim FILE_NAME = Path.GetDirectoryName(Application.ExecutablePath) & "\myConnectionString.txt"
     Dim objDataSet As DataSet
     Dim objDataView As DataView
     Dim objCurrencyManager As CurrencyManager
@@ -381,8 +381,8 @@ Public Class FunzioniTrascinamenti
                 ' txtIDReparto.
                 objCommand.Parameters.AddWithValue("@Reparto", txtReparto.SelectedValue)
                 ' The dates are sent as the pickers' short-format text, not as DateTime values.
-                objCommand.Parameters.AddWithValue("@Dal", (txtDal.Text))
-                objCommand.Parameters.AddWithValue("@Al", (txtAl.Text))
+                objCommand.Parameters.AddWithValue("@Dal", txtDal.Text)
+                objCommand.Parameters.AddWithValue("@Al", txtAl.Text)
                 objCommand.Parameters.AddWithValue("@TipoOp", txtTipo.Text)
                 ' An SQL error on the insert is shown here and passed on to the outer Catch, so
                 ' the steps below are skipped and the failure is reported.
@@ -437,8 +437,8 @@ Public Class FunzioniTrascinamenti
                 vCommand.CommandType = CommandType.Text
                 vCommand.Parameters.AddWithValue("@IDAna", txtIDAna.Text)
                 vCommand.Parameters.AddWithValue("@Reparto", txtIDReparto.Text)
-                vCommand.Parameters.AddWithValue("@Dal", (txtDal.Text))
-                vCommand.Parameters.AddWithValue("@Al", (txtAl.Text))
+                vCommand.Parameters.AddWithValue("@Dal", txtDal.Text)
+                vCommand.Parameters.AddWithValue("@Al", txtAl.Text)
                 vCommand.Parameters.AddWithValue("@TipoOp", txtTipo.Text)
 
                 ' SqlClient binds parameters by name, so adding @ID last is fine. The one value

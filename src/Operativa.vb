@@ -6,7 +6,7 @@ Public Class Operativa
     ''' Every query method rereads only the first line of this file as the connection string. If the
     ''' file is missing, that method shows a message and loads nothing.
     ''' </summary>
-    Private FILE_NAME = Path.GetDirectoryName(Application.ExecutablePath.ToString).ToString + "\myConnectionString.txt"
+    Private FILE_NAME = Path.GetDirectoryName(Application.ExecutablePath) + "\myConnectionString.txt"
     Public idTrascinamento As String
     Public TipoOp As String
     Public idRep As String
@@ -101,7 +101,6 @@ Public Class Operativa
                     Dim DD1 As Date
                     Dim DD2 As Date
                     Dim ColonneMese As Long
-                    Dim Giorni As String
                     Dim GiornoAl As Integer
                     Dim GiornoDal As Integer
 
@@ -109,7 +108,6 @@ Public Class Operativa
                     ' current culture, or the row cannot be built.
                     DD1 = DateTime.Parse(ObjDR.Item(3).ToString)
                     DD2 = DateTime.Parse(ObjDR.Item(4).ToString)
-                    i = i + 0
 
                     ' Each operation type owns one A/M/G triple among the 27 such columns, in
                     ' header order NU, UM, CA, SC, TA, PA, AN1, AN2, MU. The padding below shifts

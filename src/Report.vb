@@ -31,7 +31,7 @@ Public Class Report
   ''' The connection file is looked up beside the executable, whatever the current working directory
   ''' is.
   ''' </summary>
-  Dim FILE_NAME = Path.GetDirectoryName(Application.ExecutablePath.ToString()).ToString() + "\myConnectionString.txt"
+  Dim FILE_NAME = Path.GetDirectoryName(Application.ExecutablePath) + "\myConnectionString.txt"
   Dim objDataReader As SqlDataReader
   Dim cmd As New SqlCommand
 
@@ -49,21 +49,18 @@ Public Class Report
 
         Dim objReader As StreamReader
         objReader = File.OpenText(FILE_NAME)
-        Dim myString As String
+        Dim Stringaconnessione As String
         ' Only the first line of the file is used as the connection string. Any further lines are
         ' ignored.
-        myString = objReader.ReadLine()
-        Me.ToolStripStatusLabel2.Text = myString
+        Stringaconnessione = objReader.ReadLine()
+        Me.ToolStripStatusLabel2.Text = Stringaconnessione
         objReader.Close()
         ' The connection is never opened here. Each Fill opens and closes it around its own query.
-        Dim connA As New SqlClient.SqlConnection(myString)
-
-        Dim OggiDate As Date = DateValue(Now)
+        Dim connA As New SqlClient.SqlConnection(Stringaconnessione)
 
         Dim tblAnagrafica As New DataTable
         Dim tblOperativa As New DataTable
         Dim tbltrascinamenti As New DataTable
-        Dim tblTotaliTrascinamento As New DataTable
 
         Dim daA = New SqlClient.SqlDataAdapter("SELECT ID," &
                                                "CodiceFiscale, " &
@@ -123,7 +120,7 @@ Public Class Report
         Dim Al As New DataColumn
         Dim i As Integer
 
-        ID.DataType = System.Type.GetType("System.String")
+        ID.DataType = GetType(String)
         ID.AllowDBNull = False
         ID.Caption = "ID"
         ID.ColumnName = "ID"

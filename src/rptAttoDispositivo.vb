@@ -129,7 +129,6 @@ Public Class CachedrptAttoDispositivo
 
   Public Overridable Function GetCustomizedCacheKey(ByVal request As RequestContext) As String Implements ICachedReport.GetCustomizedCacheKey
     ' Returning Nothing supplies no custom cache key.
-    Dim key As String = Nothing
-    Return key
+    Return Nothing
   End Function
 End Class
