@@ -1,4 +1,4 @@
--- Sample data to try every job.
+-- Sample data: three persons, the departments with their operations, and periods.
 INSERT INTO Anagrafica (ID, CodiceFiscale, Categoria, Grado, Cognome, Nome, LuogoNascita, ProvNascita, DataNascita, Comune, ProvResidenza, Cap, DataArruolamento, Posizione, Omogenizzazione, Città)
 VALUES ('A001', 'RSSMRA70C15H501X', 'Ufficiali', 'Capitano', 'Rossi', 'Mario', 'Roma', 'RM', '19700315', 'Roma', 'RM', '00100', '19900901', 'In servizio', 'Sì', 'Roma');
 INSERT INTO Anagrafica (ID, CodiceFiscale, Categoria, Grado, Cognome, Nome, LuogoNascita, ProvNascita, DataNascita, Comune, ProvResidenza, Cap, DataArruolamento, Posizione, Omogenizzazione, Città)
